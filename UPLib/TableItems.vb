@@ -17,20 +17,11 @@ Namespace PackageClasses
 	End Class
 
 	''' <summary>
-	''' The *Str properties look the names up when read, so a rename shows at once.
+	''' What imports and exports share. The *Str properties look the names up when read, so a
+	''' rename shows at once.
 	''' </summary>
-	Public Class ImportTableItem
-		Private ReadOnly pkg As Package
-		Public ClassPackage As Integer
-		Public ClassName As Integer
-		''' <summary>
-		''' An object reference, from version 50.
-		''' </summary>
-		Public Package As Integer
-		''' <summary>
-		''' A name index, before version 50.
-		''' </summary>
-		Public _PackageName As Integer
+	Public MustInherit Class ObjectTableItem
+		Protected ReadOnly pkg As Package
 		Public ObjectName As Integer
 
 		Friend Sub New(ByVal pkg As Package)
@@ -42,6 +33,24 @@ Namespace PackageClasses
 				Return pkg.GetName(ObjectName)
 			End Get
 		End Property
+	End Class
+
+	Public Class ImportTableItem
+		Inherits ObjectTableItem
+		Public ClassPackage As Integer
+		Public ClassName As Integer
+		''' <summary>
+		''' An object reference, from version 50.
+		''' </summary>
+		Public Package As Integer
+		''' <summary>
+		''' A name index, before version 50.
+		''' </summary>
+		Public _PackageName As Integer
+
+		Friend Sub New(ByVal pkg As Package)
+			MyBase.New(pkg)
+		End Sub
 
 		Public ReadOnly Property ClassNameStr() As String
 			Get
@@ -64,11 +73,10 @@ Namespace PackageClasses
 	End Class
 
 	Public Class ExportTableItem
-		Private ReadOnly pkg As Package
+		Inherits ObjectTableItem
 		Public ClassRef As Integer
 		Public Super As Integer
 		Public Package As Integer
-		Public ObjectName As Integer
 		Public ObjectFlags As EObjectFlags
 		''' <summary>
 		''' The export's serialized data, unparsed.
@@ -76,14 +84,8 @@ Namespace PackageClasses
 		Public Data As New List(Of Byte)
 
 		Friend Sub New(ByVal pkg As Package)
-			Me.pkg = pkg
+			MyBase.New(pkg)
 		End Sub
-
-		Public ReadOnly Property ObjectNameStr() As String
-			Get
-				Return pkg.GetName(ObjectName)
-			End Get
-		End Property
 
 		Public ReadOnly Property ClassNameStr() As String
 			Get

@@ -51,6 +51,13 @@ Public Class Form1Tests
 		Return Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".u")
 	End Function
 
+	Private Sub SelectRows(ByVal list As ListView, ByVal ParamArray rows() As Integer)
+		f.TabControl1.SelectedTab = CType(list.Parent, TabPage)
+		For Each row As Integer In rows
+			list.Items(row).Selected = True
+		Next
+	End Sub
+
 	Private Sub Open(ByVal sample As String)
 		Answer(AddressOf f.btnOpen.PerformClick, Typed(Path.GetFullPath(Path.Combine("data", sample))))
 	End Sub
@@ -112,8 +119,7 @@ Public Class Form1Tests
 	<Fact>
 	Public Sub ImportSelectAndSetWithObjectReferences()
 		Open("sample69.u")
-		f.TabControl1.SelectedTab = f.TabPage2
-		f.lvImportTable.Items(2).Selected = True ' Actor: class Core.Class, in Engine (-2)
+		SelectRows(f.lvImportTable, 2) ' Actor: class Core.Class, in Engine (-2)
 		Assert.Equal(5, f.cmbImpName.SelectedIndex)
 		Assert.Equal(4, f.cmbImpClass.SelectedIndex)
 		Assert.Equal(1, f.cmbImpPkg.SelectedIndex)
@@ -129,8 +135,7 @@ Public Class Form1Tests
 	Public Sub ImportPackageIsANameBeforeVersion50()
 		Open("sample45.u")
 		Assert.Equal(23, f.cmbImpPkg.Items.Count)
-		f.TabControl1.SelectedTab = f.TabPage2
-		f.lvImportTable.Items(2).Selected = True
+		SelectRows(f.lvImportTable, 2)
 		Assert.Equal(2, f.cmbImpPkg.SelectedIndex)
 		f.cmbImpPkg.SelectedIndex = 1
 		f.btnImpSet.PerformClick()
@@ -140,8 +145,7 @@ Public Class Form1Tests
 	<Fact>
 	Public Sub ExportSelectAndSet()
 		Open("sample69.u")
-		f.TabControl1.SelectedTab = f.TabPage3
-		f.lvExportTable.Items(1).Selected = True ' MyTex: class -4, in export 3
+		SelectRows(f.lvExportTable, 1) ' MyTex: class -4, in export 3
 		Assert.Equal(8, f.cmbExpName.SelectedIndex)
 		Assert.Equal(3, f.cmbExpClass.SelectedIndex)
 		Assert.Equal(5, f.cmbExpSuper.SelectedIndex)
@@ -158,8 +162,7 @@ Public Class Form1Tests
 	<Fact>
 	Public Sub FlagsEditReturnsTheTickedFlags()
 		Open("sample69.u")
-		f.TabControl1.SelectedTab = f.TabPage3
-		f.lvExportTable.Items(0).Selected = True
+		SelectRows(f.lvExportTable, 0)
 		Answer(AddressOf f.btnExpFlags.PerformClick, Sub(dlg) CType(dlg.Controls("ListBox1"), ListBox).SetSelected(27, True))
 		Assert.Equal(&H4070004, CInt(f.nuExpFlags.Value))
 	End Sub
@@ -167,8 +170,7 @@ Public Class Form1Tests
 	<Fact>
 	Public Sub ExportNameButtonPicksANewOrExistingName()
 		Open("sample69.u")
-		f.TabControl1.SelectedTab = f.TabPage3
-		f.lvExportTable.Items(0).Selected = True
+		SelectRows(f.lvExportTable, 0)
 		Answer(AddressOf f.btnExpName.PerformClick, Typed("Hero"))
 		Assert.Equal(23, f.cmbExpName.SelectedIndex)
 		Assert.Equal("23: Hero", f.cmbExpName.Items(23))
@@ -181,8 +183,7 @@ Public Class Form1Tests
 	<Fact>
 	Public Sub SaveDataWritesTheRawBytes()
 		Open("sample69.u")
-		f.TabControl1.SelectedTab = f.TabPage3
-		f.lvExportTable.Items(1).Selected = True
+		SelectRows(f.lvExportTable, 1)
 		Dim file As String = TempFile()
 		Answer(AddressOf f.btnSaveData.PerformClick, Typed(file))
 		Assert.Equal(New Byte() {&H16, 1, 7, 0, 1, 2, 3, 4}, IO.File.ReadAllBytes(file))
@@ -191,8 +192,7 @@ Public Class Form1Tests
 	<Fact>
 	Public Sub ViewPropsShowsEveryProperty()
 		Open("sample69.u")
-		f.TabControl1.SelectedTab = f.TabPage3
-		f.lvExportTable.Items(0).Selected = True
+		SelectRows(f.lvExportTable, 0)
 		Assert.Equal(String.Join(vbCrLf, "Health = 100", "Speed = 2.5", "bHidden = True", "Tag = MyTag", "Owner = MyTex",
 								 "Skin[2] = Texture", "Label = Hello", "Location = Vector 00-00-80-3F-00-00-00-40-00-00-40-40"),
 					 Answer(AddressOf f.btnViewProps.PerformClick))
@@ -201,9 +201,7 @@ Public Class Form1Tests
 	<Fact>
 	Public Sub DeleteNullsOutTheSelectedExports()
 		Open("sample69.u")
-		f.TabControl1.SelectedTab = f.TabPage3
-		f.lvExportTable.Items(0).Selected = True
-		f.lvExportTable.Items(3).Selected = True
+		SelectRows(f.lvExportTable, 0, 3)
 		f.btnDelete.PerformClick()
 		Assert.Equal(New String() {"", "Texture", "Package", ""}, f.lvExportTable.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
 		Assert.Equal("MyActor", f.lvExportTable.Items(0).Text)
@@ -212,8 +210,7 @@ Public Class Form1Tests
 	<Fact>
 	Public Sub LeaveNullsOutAllOtherExports()
 		Open("sample69.u")
-		f.TabControl1.SelectedTab = f.TabPage3
-		f.lvExportTable.Items(1).Selected = True
+		SelectRows(f.lvExportTable, 1)
 		f.btnLeave.PerformClick()
 		Assert.Equal(New String() {"", "Texture", "", ""}, f.lvExportTable.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text))
 		Assert.Equal("Group1", f.lvExportTable.Items(1).SubItems(3).Text)
@@ -225,8 +222,7 @@ Public Class Form1Tests
 		f.lbNameTable.SelectedIndex = 7
 		f.tbName.Text = "Hero"
 		f.btnNameSet.PerformClick()
-		f.TabControl1.SelectedTab = f.TabPage3
-		f.lvExportTable.Items(0).Selected = True
+		SelectRows(f.lvExportTable, 0)
 		f.btnDelete.PerformClick()
 		Dim file As String = TempFile()
 		Answer(AddressOf f.btnSave.PerformClick, Typed(file))

@@ -32,11 +32,14 @@ Public Class PackageTests
 
 	<Fact>
 	Public Sub CompactIndexRoundTripsEveryLength()
-		For Each value As Integer In {0, -3, 100, -8191, 1048575, -134217727, Integer.MaxValue}
+		Dim values() As Integer = {0, -3, 100, -8192, 1048575, -134217727, Integer.MaxValue}
+		Dim lengths() As Integer = {1, 1, 2, 3, 3, 4, 5}
+		For i As Integer = 0 To values.Length - 1
 			Dim stream As New MemoryStream
-			WriteIndex(New BinaryWriter(stream), value)
+			WriteIndex(New BinaryWriter(stream), values(i))
+			Assert.Equal(lengths(i), stream.Length)
 			stream.Position = 0
-			Assert.Equal(value, ReadIndex(New BinaryReader(stream)))
+			Assert.Equal(values(i), ReadIndex(New BinaryReader(stream)))
 			Assert.Equal(stream.Length, stream.Position)
 		Next
 		Dim bytes As New MemoryStream
