@@ -41,6 +41,7 @@ Namespace PackageClasses
 				r.BaseStream.Position = r.ReadInt32()
 				heritage = r.ReadBytes(heritageCount * 16)
 			Else
+				' GUID (16 bytes), generation count, generations: read as one block.
 				r.BaseStream.Position += 16
 				Dim generationCount As Integer = r.ReadInt32()
 				r.BaseStream.Position -= 20
