@@ -108,71 +108,70 @@ Namespace PackageClasses
 		Public Sub Save(ByVal fileName As String)
 			Dim stream As New MemoryStream
 			Dim w As New BinaryWriter(stream)
-			' The header has a fixed size: it is written twice, the second time with the offsets.
-			Dim nameOffset, importOffset, exportOffset, heritageOffset As Integer
-			For pass As Integer = 1 To 2
-				stream.Position = 0
-				w.Write(PackageTag)
-				w.Write(CUShort(PackageVersion))
-				w.Write(licenseeVersion)
-				w.Write(packageFlags)
-				w.Write(NameTable.Count)
-				w.Write(nameOffset)
-				w.Write(ExportTable.Count)
-				w.Write(exportOffset)
-				w.Write(ImportTable.Count)
-				w.Write(importOffset)
-				If PackageVersion < 68 Then
-					w.Write(heritage.Length \ 16)
-					w.Write(heritageOffset)
-				Else
-					w.Write(guidAndGenerations)
-				End If
-				If pass = 2 Then Exit For
+			' The header has a fixed size: the rest is written after it first, then the header with
+			' the offsets that came out.
+			stream.Position = 36 + If(PackageVersion < 68, 8, guidAndGenerations.Length)
+			Dim heritageOffset As Integer
+			If PackageVersion < 68 Then
+				heritageOffset = CInt(stream.Position)
+				w.Write(heritage)
+			End If
 
-				If PackageVersion < 68 Then
-					heritageOffset = CInt(stream.Position)
-					w.Write(heritage)
-				End If
-
-				nameOffset = CInt(stream.Position)
-				For Each item As NameTableItem In NameTable
-					Dim bytes As Byte() = NameEncoding.GetBytes(item.Name & vbNullChar)
-					If PackageVersion >= 64 Then WriteIndex(w, bytes.Length)
-					w.Write(bytes)
-					w.Write(item.Flags)
-				Next
-
-				importOffset = CInt(stream.Position)
-				For Each imp As ImportTableItem In ImportTable
-					WriteIndex(w, imp.ClassPackage)
-					WriteIndex(w, imp.ClassName)
-					If PackageVersion >= 50 Then
-						w.Write(imp.Package)
-					Else
-						WriteIndex(w, imp._PackageName)
-					End If
-					WriteIndex(w, imp.ObjectName)
-				Next
-
-				Dim serialOffsets As New List(Of Integer)
-				For Each exp As ExportTableItem In ExportTable
-					serialOffsets.Add(CInt(stream.Position))
-					w.Write(exp.Data.ToArray())
-				Next
-
-				exportOffset = CInt(stream.Position)
-				For i As Integer = 0 To ExportTable.Count - 1
-					Dim exp As ExportTableItem = ExportTable(i)
-					WriteIndex(w, exp.ClassRef)
-					WriteIndex(w, exp.Super)
-					w.Write(exp.Package)
-					WriteIndex(w, exp.ObjectName)
-					w.Write(CInt(exp.ObjectFlags))
-					WriteIndex(w, exp.Data.Count)
-					If exp.Data.Count > 0 Then WriteIndex(w, serialOffsets(i))
-				Next
+			Dim nameOffset As Integer = CInt(stream.Position)
+			For Each item As NameTableItem In NameTable
+				Dim bytes As Byte() = NameEncoding.GetBytes(item.Name & vbNullChar)
+				If PackageVersion >= 64 Then WriteIndex(w, bytes.Length)
+				w.Write(bytes)
+				w.Write(item.Flags)
 			Next
+
+			Dim importOffset As Integer = CInt(stream.Position)
+			For Each imp As ImportTableItem In ImportTable
+				WriteIndex(w, imp.ClassPackage)
+				WriteIndex(w, imp.ClassName)
+				If PackageVersion >= 50 Then
+					w.Write(imp.Package)
+				Else
+					WriteIndex(w, imp._PackageName)
+				End If
+				WriteIndex(w, imp.ObjectName)
+			Next
+
+			Dim serialOffsets As New List(Of Integer)
+			For Each exp As ExportTableItem In ExportTable
+				serialOffsets.Add(CInt(stream.Position))
+				w.Write(exp.Data.ToArray())
+			Next
+
+			Dim exportOffset As Integer = CInt(stream.Position)
+			For i As Integer = 0 To ExportTable.Count - 1
+				Dim exp As ExportTableItem = ExportTable(i)
+				WriteIndex(w, exp.ClassRef)
+				WriteIndex(w, exp.Super)
+				w.Write(exp.Package)
+				WriteIndex(w, exp.ObjectName)
+				w.Write(CInt(exp.ObjectFlags))
+				WriteIndex(w, exp.Data.Count)
+				If exp.Data.Count > 0 Then WriteIndex(w, serialOffsets(i))
+			Next
+
+			stream.Position = 0
+			w.Write(PackageTag)
+			w.Write(CUShort(PackageVersion))
+			w.Write(licenseeVersion)
+			w.Write(packageFlags)
+			w.Write(NameTable.Count)
+			w.Write(nameOffset)
+			w.Write(ExportTable.Count)
+			w.Write(exportOffset)
+			w.Write(ImportTable.Count)
+			w.Write(importOffset)
+			If PackageVersion < 68 Then
+				w.Write(heritage.Length \ 16)
+				w.Write(heritageOffset)
+			Else
+				w.Write(guidAndGenerations)
+			End If
 			File.WriteAllBytes(fileName, stream.ToArray())
 		End Sub
 
