@@ -105,12 +105,13 @@ Namespace PackageClasses
 
 		''' <summary>
 		''' Reads the tagged properties at the start of the data (after the state frame when the
-		''' flags hold RF_HasStack), up to the "None" name or the end of the data.
+		''' flags hold RF_HasStack and NullOut has not emptied the data), up to the "None" name or the
+		''' end of the data.
 		''' </summary>
 		Public Function GetProperties() As PropertyList
 			Dim r As New BinaryReader(New MemoryStream(Data.ToArray()))
 			Dim props As New PropertyList
-			If (ObjectFlags And EObjectFlags.RF_HasStack) <> 0 Then
+			If Data.Count > 0 AndAlso (ObjectFlags And EObjectFlags.RF_HasStack) <> 0 Then
 				Dim node As Integer = ReadIndex(r)
 				ReadIndex(r) ' state node
 				r.ReadInt64() ' probe mask

@@ -25,10 +25,12 @@ Public Class FlagSelector
                 End If
             Next
 
+            selector.Dispose()
             Return newFlags
         End If
 
         ' Any result other than OK leaves the value unchanged.
+        selector.Dispose()
         Return flagValues
     End Function
 
@@ -43,8 +45,8 @@ Public Class FlagSelector
 
     Public Sub PlaceWindowBelowCursor(ByVal window As Form)
         Dim currentMousePos As Point = Control.MousePosition()
-        currentMousePos.X = CInt(currentMousePos.X - (window.Location.X / 2))
-        currentMousePos.Y = CInt(currentMousePos.Y - (window.Location.Y / 2))
+        currentMousePos.X = CInt(currentMousePos.X - (window.Width / 2))
+        currentMousePos.Y = CInt(currentMousePos.Y - (window.Height / 2))
 
         currentMousePos.X = Math.Min(My.Computer.Screen.WorkingArea.Right - window.Width, currentMousePos.X)
         currentMousePos.Y = Math.Min(My.Computer.Screen.WorkingArea.Bottom - window.Height, currentMousePos.Y)

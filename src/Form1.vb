@@ -6,7 +6,7 @@ Imports UPLib.PackageClasses
 Partial Public Class Form1
 
 	''' <summary>
-	''' Stays Nothing until Open succeeds. Every handler below reads it without a check.
+	''' Stays Nothing until Open succeeds, so the buttons that need no selection check it first.
 	''' </summary>
 	Private pkg As Package
 
@@ -33,6 +33,7 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub btnFind_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNameFind.Click
+		If pkg Is Nothing Then Exit Sub
 		Dim ni As Integer
 		For ni = 0 To pkg.NameTable.Count - 1
 			' Case-insensitive, and the first match wins.
@@ -50,13 +51,20 @@ Partial Public Class Form1
 
 	Private Sub btnOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOpen.Click
 		If OpenDlg.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
-		pkg = New Package(OpenDlg.FileName)
+		Try
+			pkg = New Package(OpenDlg.FileName)
+		Catch ex As Exception
+			' The package open before stays in place, with its edits.
+			MsgBox(ex.Message)
+			Exit Sub
+		End Try
 		UpdateNameTable()
 		UpdateImportTable()
 		UpdateExportTable()
 	End Sub
 
 	Private Sub btnSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSave.Click
+		If pkg Is Nothing Then Exit Sub
 		If SaveDlg.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
 		pkg.Save(SaveDlg.FileName)
 	End Sub
@@ -217,6 +225,7 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub btnImpSet_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnImpSet.Click
+		If pkg Is Nothing Then Exit Sub
 		If lvImportTable.SelectedItems.Count = 1 Then
 			Dim ind As Integer
 			ind = lvImportTable.SelectedIndices.Item(0)
@@ -239,6 +248,7 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub btnNameAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNameAdd.Click
+		If pkg Is Nothing Then Exit Sub
 		Dim count As Integer
 		count = pkg.NameTable.Count
 		Dim ind As Integer
@@ -277,6 +287,7 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub btnExpSet_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExpSet.Click
+		If pkg Is Nothing Then Exit Sub
 		If lvExportTable.SelectedItems.Count = 1 Then
 			Dim ind As Integer
 			ind = lvExportTable.SelectedIndices.Item(0)
@@ -309,6 +320,7 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub btnExpName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExpName.Click
+		If cmbExpName.SelectedIndex = -1 Then Exit Sub
 		Dim oldName As String
 		' InputBox returns "" on Cancel too, so both end here. The new name only reaches the
 		' export when Set is pressed.
@@ -318,6 +330,7 @@ Partial Public Class Form1
 		If newName = "" Then Exit Sub
 		Dim ind As Integer
 		ind = pkg.AddName(newName)
+		UpdateNameTable()
 		' Refilled before selecting, so a newly appended index exists in the combo.
 		Cmb_PutNames(cmbExpName, pkg)
 		cmbExpName.SelectedIndex = ind

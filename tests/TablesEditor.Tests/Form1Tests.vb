@@ -19,8 +19,8 @@ Public Class Form1Tests
 	End Sub
 
 	''' <summary>
-	''' Runs click and answers the first modal dialog it opens: fill acts on the dialog, then its
-	''' OK, Open or Save button is pressed. Returns a message box's text, else the dialog's title.
+	''' Runs click and answers each modal dialog it opens: fill acts on the first, then each one's
+	''' OK, Open or Save button is pressed. Returns the last message box's text, else dialog title.
 	''' </summary>
 	Private Shared Function Answer(ByVal click As Action, Optional ByVal fill As Action(Of Form) = Nothing) As String
 		Dim shown As String = Nothing
@@ -28,10 +28,10 @@ Public Class Form1Tests
 		AddHandler timer.Tick, Sub()
 								   Dim dlg As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.Modal)
 								   If dlg Is Nothing Then Exit Sub
-								   timer.Stop()
 								   Dim message As FieldInfo = dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
 								   shown = If(message Is Nothing, dlg.Text, CStr(message.GetValue(dlg)))
 								   If fill IsNot Nothing Then fill(dlg)
+								   fill = Nothing
 								   dlg.Controls.OfType(Of Button)().First(Function(b) {"OK", "Open", "Save"}.Contains(b.Text)).PerformClick()
 							   End Sub
 		timer.Start()
@@ -78,6 +78,10 @@ Public Class Form1Tests
 		Assert.Equal("-1: Core", f.cmbExpClass.Items(0))
 		Assert.Equal("0: None", f.cmbExpClass.Items(5))
 		Assert.Equal("4: StateObj", f.cmbImpPkg.Items(9))
+		Dim file As String = TempFile()
+		IO.File.WriteAllText(file, "text")
+		Assert.Equal(file & " is not an Unreal package: the package tag is missing.", Answer(AddressOf f.btnOpen.PerformClick, Typed(file)))
+		Assert.Equal(4, f.lvExportTable.Items.Count)
 	End Sub
 
 	<Fact>
@@ -95,6 +99,7 @@ Public Class Form1Tests
 
 	<Fact>
 	Public Sub FindSelectsFirstMatchOrSaysItIsMissing()
+		f.btnNameFind.PerformClick() ' before any package is open
 		Open("sample69.u")
 		f.tbName.Text = "mytex"
 		f.btnNameFind.PerformClick()
@@ -106,6 +111,7 @@ Public Class Form1Tests
 
 	<Fact>
 	Public Sub AddAppendsANewNameOnly()
+		f.btnNameAdd.PerformClick() ' before any package is open
 		Open("sample69.u")
 		f.tbName.Text = "Brand"
 		Assert.Equal("Added Brand at 23.", Answer(AddressOf f.btnNameAdd.PerformClick))
@@ -118,6 +124,8 @@ Public Class Form1Tests
 
 	<Fact>
 	Public Sub ImportSelectAndSetWithObjectReferences()
+		f.TabControl1.SelectedTab = f.TabPage2
+		f.btnImpSet.PerformClick() ' before any package is open
 		Open("sample69.u")
 		SelectRows(f.lvImportTable, 2) ' Actor: class Core.Class, in Engine (-2)
 		Assert.Equal(5, f.cmbImpName.SelectedIndex)
@@ -144,6 +152,8 @@ Public Class Form1Tests
 
 	<Fact>
 	Public Sub ExportSelectAndSet()
+		f.TabControl1.SelectedTab = f.TabPage3
+		f.btnExpSet.PerformClick() ' before any package is open
 		Open("sample69.u")
 		SelectRows(f.lvExportTable, 1) ' MyTex: class -4, in export 3
 		Assert.Equal(8, f.cmbExpName.SelectedIndex)
@@ -163,8 +173,15 @@ Public Class Form1Tests
 	Public Sub FlagsEditReturnsTheTickedFlags()
 		Open("sample69.u")
 		SelectRows(f.lvExportTable, 0)
-		Answer(AddressOf f.btnExpFlags.PerformClick, Sub(dlg) CType(dlg.Controls("ListBox1"), ListBox).SetSelected(27, True))
+		Cursor.Position = New Point(400, 300)
+		Dim center As Point
+		Answer(AddressOf f.btnExpFlags.PerformClick, Sub(dlg)
+														 center = New Point(dlg.Left + dlg.Width \ 2, dlg.Top + dlg.Height \ 2)
+														 CType(dlg.Controls("ListBox1"), ListBox).SetSelected(27, True)
+													 End Sub)
 		Assert.Equal(&H4070004, CInt(f.nuExpFlags.Value))
+		Assert.InRange(center.X, 399, 401) ' centred on the cursor
+		Assert.InRange(center.Y, 299, 301)
 	End Sub
 
 	<Fact>
@@ -178,6 +195,11 @@ Public Class Form1Tests
 		Assert.Equal(22, f.cmbExpName.SelectedIndex)
 		f.btnExpSet.PerformClick()
 		Assert.Equal("Mass", f.lvExportTable.Items(0).Text)
+		f.btnExpName.PerformClick() ' no export selected after Set
+		f.TabControl1.SelectedTab = f.TabPage1
+		f.tbName.Text = "hero"
+		f.btnNameFind.PerformClick()
+		Assert.Equal(23, f.lbNameTable.SelectedIndex)
 	End Sub
 
 	<Fact>
@@ -196,6 +218,11 @@ Public Class Form1Tests
 		Assert.Equal(String.Join(vbCrLf, "Health = 100", "Speed = 2.5", "bHidden = True", "Tag = MyTag", "Owner = MyTex",
 								 "Skin[2] = Texture", "Label = Hello", "Location = Vector 00-00-80-3F-00-00-00-40-00-00-40-40"),
 					 Answer(AddressOf f.btnViewProps.PerformClick))
+		f.lvExportTable.Items(0).Selected = False
+		SelectRows(f.lvExportTable, 3) ' StateObj, whose state frame Delete empties
+		f.btnDelete.PerformClick()
+		SelectRows(f.lvExportTable, 3)
+		Assert.Equal("", Answer(AddressOf f.btnViewProps.PerformClick))
 	End Sub
 
 	<Fact>
@@ -218,6 +245,7 @@ Public Class Form1Tests
 
 	<Fact>
 	Public Sub SaveWritesTheEditedPackage()
+		Assert.Null(Answer(AddressOf f.btnSave.PerformClick, Typed(TempFile()))) ' no dialog before any package is open
 		Open("sample61.u")
 		f.lbNameTable.SelectedIndex = 7
 		f.tbName.Text = "Hero"
