@@ -47,13 +47,7 @@ Public Module FlagLists
                                         FI("RF_DebugSerialize", &H40000000), _
                                         FI("RF_DebugDestroy", &H80000000)}
 
-    ''' <summary>
-    ''' Integer literals reach value as decimal text and CInt parses them back. For example,
-    ''' &amp;H80000000 arrives as "-2147483648" and returns that same Integer.
-    ''' </summary>
-    Private Function FI(ByVal name As String, ByVal value As String) As FlagInfo
-        Dim info As New FlagInfo With {.Name = name, .Value = CInt(value)}
-
-        Return info
+    Private Function FI(ByVal name As String, ByVal value As Integer) As FlagInfo
+        Return New FlagInfo With {.Name = name, .Value = value}
     End Function
 End Module
