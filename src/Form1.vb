@@ -19,7 +19,7 @@ Partial Public Class Form1
 		End If
 	End Sub
 
-	Private Sub btnSet_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNameSet.Click
+	Private Sub btnNameSet_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNameSet.Click
 		If lbNameTable.SelectedItems.Count = 1 Then
 			Dim ind As Integer
 			ind = lbNameTable.SelectedIndex
@@ -32,7 +32,7 @@ Partial Public Class Form1
 		End If
 	End Sub
 
-	Private Sub btnFind_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNameFind.Click
+	Private Sub btnNameFind_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNameFind.Click
 		If pkg Is Nothing Then Exit Sub
 		Dim ni As Integer
 		For ni = 0 To pkg.NameTable.Count - 1
