@@ -40,10 +40,10 @@ Public Class FlagSelector
     End Sub
 
     Private Sub FlagSelector_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Me.PlaceWindowBelowCursor(Me)
+        Me.CenterWindowOnCursor(Me)
     End Sub
 
-    Public Sub PlaceWindowBelowCursor(ByVal window As Form)
+    Public Sub CenterWindowOnCursor(ByVal window As Form)
         Dim currentMousePos As Point = Control.MousePosition()
         currentMousePos.X = CInt(currentMousePos.X - (window.Width / 2))
         currentMousePos.Y = CInt(currentMousePos.Y - (window.Height / 2))
